@@ -25,12 +25,16 @@ Public Class PrtCliTests
         Directory.Delete(workFolder, True)
     End Sub
 
-    Private Sub Start(ByVal ParamArray arguments() As String)
+    ' A file that the build of the same configuration wrote for the net48 project in projectFolder.
+    Private Shared Function BuiltFile(ByVal projectFolder As String, ByVal fileName As String) As String
         Dim testOutput As New DirectoryInfo(AppContext.BaseDirectory)
-        Dim configuration As String = testOutput.Parent.Name
         Dim root As String = testOutput.Parent.Parent.Parent.Parent.FullName
+        Return Path.Combine(root, projectFolder, "bin", testOutput.Parent.Name, "net48", fileName)
+    End Function
+
+    Private Sub Start(ByVal ParamArray arguments() As String)
         Dim info As New ProcessStartInfo("mono")
-        info.ArgumentList.Add(Path.Combine(root, "src", "bin", configuration, "net48", "PrtCli.exe"))
+        info.ArgumentList.Add(BuiltFile("src", "PrtCli.exe"))
         For Each argument As String In arguments
             info.ArgumentList.Add(argument)
         Next
@@ -151,6 +155,19 @@ Public Class PrtCliTests
         Click("OK")
         AssertEnded()
         Assert.False(Directory.Exists(sendFolder))
+        Assert.True(File.Exists(printFile))
+    End Sub
+
+    <Fact>
+    Public Sub View_OpensViewerOnFileAndKeepsDialog()
+        File.Copy(BuiltFile(Path.Combine("stubs", "SfCsVw"), "SfCsVw.exe"), Path.Combine(faxFolder, "SfCsVw.exe"))
+        Start(printFile)
+        Click("表示(&V)")
+        Dim viewer As String = WaitForWindow("ビューア")
+        WaitForWindow(printFile)
+        Xdotool("windowkill " & viewer)
+        Assert.False(program.HasExited)
+        Assert.NotNull(FindWindow(SendButton))
         Assert.True(File.Exists(printFile))
     End Sub
 
