@@ -47,17 +47,24 @@ Public Class PrtCliTests
     Private Shared Function FindWindow(ByVal name As String) As String
         Dim info As New ProcessStartInfo("sh")
         info.ArgumentList.Add("-c")
-        info.ArgumentList.Add("for w in $(xdotool search --onlyvisible --name ''); do echo $w ""$(xdotool getwindowname $w)""; done")
+        ' xdotool search fails as a whole when a window closes while it looks (and when it finds
+        ' none): then it is asked again, a few times.
+        info.ArgumentList.Add("ws=$(xdotool search --onlyvisible --name '') || exit 1; for w in $ws; do echo $w ""$(xdotool getwindowname $w)""; done")
         info.RedirectStandardOutput = True
         info.RedirectStandardError = True
-        Using lister As Process = Process.Start(info)
-            Dim lines() As String = lister.StandardOutput.ReadToEnd().Split(ControlChars.Lf)
-            lister.WaitForExit()
-            For Each line As String In lines
-                Dim idAndName() As String = line.Split(New Char() {" "c}, 2)
-                If idAndName.Length = 2 AndAlso idAndName(1) = name Then Return idAndName(0)
-            Next
-        End Using
+        For attempt As Integer = 1 To 5
+            Using lister As Process = Process.Start(info)
+                Dim lines() As String = lister.StandardOutput.ReadToEnd().Split(ControlChars.Lf)
+                lister.WaitForExit()
+                If lister.ExitCode = 0 Then
+                    For Each line As String In lines
+                        Dim idAndName() As String = line.Split(New Char() {" "c}, 2)
+                        If idAndName.Length = 2 AndAlso idAndName(1) = name Then Return idAndName(0)
+                    Next
+                    Return Nothing
+                End If
+            End Using
+        Next
         Return Nothing
     End Function
 
