@@ -99,9 +99,9 @@ Public Class PrtCliTests
     <InlineData("print.prn")>
     <InlineData("print result.prn")>
     Public Sub Open_ShowsDialogOnFile(ByVal fileName As String)
-        Dim file As String = Path.Combine(workFolder, fileName)
-        IO.File.WriteAllText(file, "print result")
-        Start(file)
+        Dim namedFile As String = Path.Combine(workFolder, fileName)
+        File.WriteAllText(namedFile, "print result")
+        Start(namedFile)
         WaitForWindow(SendButton)
         Assert.Null(FindWindow("OK"))
     End Sub

@@ -22,7 +22,7 @@ Public Class AxSFCSEnv
     End Function
 
     Public Function CheckInstall() As Integer
-        Return If(SfcsFolder() <> "" AndAlso Directory.Exists(SfcsFolder()), 0, 1)
+        Return If(Directory.Exists(SfcsFolder()), 0, 1)
     End Function
 
     ' Only folder 0, the send-request folder, is known here.

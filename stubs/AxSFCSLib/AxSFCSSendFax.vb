@@ -55,11 +55,13 @@ Public Class AxSFCSSendFax
             lines.Add("DOC=" & document)
         Next
         lines.Add("PARAM=" & docParam)
-        Dim number As Integer = 1
-        Do While File.Exists(Path.Combine(folder, "request" & number & ".txt"))
+        Dim requestFile As String
+        Dim number As Integer = 0
+        Do
             number += 1
-        Loop
-        File.WriteAllLines(Path.Combine(folder, "request" & number & ".txt"), lines)
+            requestFile = Path.Combine(folder, "request" & number & ".txt")
+        Loop While File.Exists(requestFile)
+        File.WriteAllLines(requestFile, lines)
         Return 0
     End Function
 End Class
