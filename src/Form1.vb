@@ -103,7 +103,7 @@ Friend Class Form1
                 strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, len_rename - 1)
             End If
             s_strFileName = strTempCommand
-        Else : s_strFileName = base_In
+        Else : s_strFileName = strTempCommand
         End If
 
         '
