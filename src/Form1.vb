@@ -57,14 +57,14 @@ Friend Class Form1
         End Set
     End Property
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim base_In As String
-        Dim len_rename As Short
+        Dim strCommandLine As String
+        Dim intLen As Short
         s_strFileName = ""
-        base_In = Command()
+        strCommandLine = Command()
         '
         ' コマンドライン引数から印刷結果ファイル名を取得
         '
-        If base_In = "" Then
+        If strCommandLine = "" Then
             MsgBox("コマンドラインに印刷結果ファイルが指定されていません。", MsgBoxStyle.Critical, s_cstTITLE)
             Close()
             End
@@ -72,35 +72,35 @@ Friend Class Form1
         '
         ' コマンドライン引数の前後の余分なスペースを省く処理
         '
-        Dim strTempCommand As String = base_In
+        Dim strTempCommand As String = strCommandLine
         ' An argument of spaces only trims to an empty string, and both loops exit on length zero.
         Do While True
-            len_rename = Len(strTempCommand)
-            If len_rename = 0 Then Exit Do
+            intLen = Len(strTempCommand)
+            If intLen = 0 Then Exit Do
             If Microsoft.VisualBasic.Left(strTempCommand, 1) = " " Then
-                strTempCommand = Microsoft.VisualBasic.Right(strTempCommand, len_rename - 1)
+                strTempCommand = Microsoft.VisualBasic.Right(strTempCommand, intLen - 1)
             Else : Exit Do
             End If
         Loop
         Do While True
-            len_rename = Len(strTempCommand)
-            If len_rename = 0 Then Exit Do
+            intLen = Len(strTempCommand)
+            If intLen = 0 Then Exit Do
             If Microsoft.VisualBasic.Right(strTempCommand, 1) = " " Then
-                strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, len_rename - 1)
+                strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, intLen - 1)
             Else : Exit Do
             End If
         Loop
         '
         ' 引数の最初と終わりの"を取り除く
         '
-        len_rename = Len(strTempCommand)
+        intLen = Len(strTempCommand)
         ' An opening quote is needed before the closing one is stripped. A lone quote leaves an
         ' empty name.
         If Microsoft.VisualBasic.Left(strTempCommand, 1) = """" Then
-            strTempCommand = Microsoft.VisualBasic.Right(strTempCommand, len_rename - 1)
-            len_rename = Len(strTempCommand)
+            strTempCommand = Microsoft.VisualBasic.Right(strTempCommand, intLen - 1)
+            intLen = Len(strTempCommand)
             If Microsoft.VisualBasic.Right(strTempCommand, 1) = """" Then
-                strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, len_rename - 1)
+                strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, intLen - 1)
             End If
             s_strFileName = strTempCommand
         Else : s_strFileName = strTempCommand
