@@ -206,13 +206,8 @@ Friend Class Form1
         ' Preallocated buffer of 161 characters for GetSfcsFolder to fill.
         Dim folder As String = New String(Chr(0), 160 + 1)
         If SFCSEnv1.GetSfcsFolder(folder) = 0 Then
-            Dim cmd As Object
-            cmd = "\SfCsVw.exe"
-            Dim arg As Object
-            arg = " /Tビューア "
-            ' The viewer path and the file name are quoted so spaces in them survive. Style 1
-            ' opens the window normally, with focus.
-            Shell("""" & folder & cmd & """" & arg & """" & s_strFileName & """", 1)
+            ' The viewer path and the file name are quoted so spaces in them survive.
+            Shell("""" & folder & "\SfCsVw.exe"" /Tビューア """ & s_strFileName & """", AppWinStyle.NormalFocus)
         End If
     End Sub
 End Class
