@@ -102,9 +102,8 @@ Friend Class Form1
             If Microsoft.VisualBasic.Right(strTempCommand, 1) = """" Then
                 strTempCommand = Microsoft.VisualBasic.Left(strTempCommand, intLen - 1)
             End If
-            s_strFileName = strTempCommand
-        Else : s_strFileName = strTempCommand
         End If
+        s_strFileName = strTempCommand
 
         '
         ' 印刷結果ファイルの存在チェック
