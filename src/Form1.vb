@@ -178,7 +178,7 @@ Friend Class Form1
             MsgBox("メモリエラーが発生しました", MsgBoxStyle.Critical, s_cstTITLE)
             Exit Sub
         End If
-        SFCSSendFax1.SetDocInfoParam((1))
+        SFCSSendFax1.SetDocInfoParam(1)
         retc = SFCSSendFax1.MakeSendMission("", "", "", "")
         If retc = 0 Then
             MsgBox("送信命令ファイルを作成しました。", MsgBoxStyle.OKOnly, s_cstTITLE)
