@@ -171,7 +171,7 @@ Friend Class Form1
             MsgBox("メモリエラーが発生しました", MsgBoxStyle.Critical, s_cstTITLE)
             Exit Sub
         End If
-        ' Same reason as ResetSendInfo: clears any document left by an earlier failed click.
+        ' Clears any document left by an earlier failed click, as ResetSendInfo does the recipients.
         SFCSSendFax1.ResetDocInfo()
         retc = SFCSSendFax1.AddDocInfo(s_strFileName)
         If retc <> 0 Then
